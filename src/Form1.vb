@@ -1,0 +1,5 @@
+Public Class Form1
+    Private Sub Form1_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        Application.Exit()
+    End Sub
+End Class
