@@ -109,27 +109,16 @@ Public Class LoginTests
         Assert.True(login.IsDisposed)
     End Sub
 
-    <Fact>
-    Public Sub BlankPasswordAsksForBothAndGoesNoFurther()
-        MakeData("admin", "")
-        Dim login = ShowLogin("admin", "   ")
-        Dim seen = ClickOk(login, AddressOf MessageBoxText)
-        Assert.Contains("|OK|", seen)
-        Assert.Contains("请输入用户名或密码！", seen)
-        Assert.True(login.Visible)
-        Assert.Empty(Application.OpenForms.OfType(Of Form1)())
-        login.Close()
-    End Sub
-
     <Theory>
-    <InlineData("admin", "wrong")>
-    <InlineData("nobody", "secret")>
-    Public Sub WrongNameOrPasswordOffersRetryAndStays(ByVal name As String, ByVal password As String)
+    <InlineData("admin", "   ", "|OK|", "请输入用户名或密码！")>
+    <InlineData("admin", "wrong", "用户名或密码错误|Retry Cancel|", "用户名或密码错误，请重试？")>
+    <InlineData("nobody", "secret", "用户名或密码错误|Retry Cancel|", "用户名或密码错误，请重试？")>
+    Public Sub RefusedLoginShowsItsMessageAndStays(ByVal name As String, ByVal password As String, ByVal captionAndButtons As String, ByVal message As String)
         MakeData("admin", "secret")
         Dim login = ShowLogin(name, password)
         Dim seen = ClickOk(login, AddressOf MessageBoxText)
-        Assert.Contains("用户名或密码错误|Retry Cancel|", seen)
-        Assert.Contains("用户名或密码错误，请重试？", seen)
+        Assert.Contains(captionAndButtons, seen)
+        Assert.Contains(message, seen)
         Assert.True(login.Visible)
         Assert.Empty(Application.OpenForms.OfType(Of Form1)())
         login.Close()
