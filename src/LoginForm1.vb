@@ -44,6 +44,8 @@ Public Class LoginForm1
             End If
             ds = Nothing
             adp = Nothing
+        Else
+            MsgBox("用户名或密码错误，请重试？", MsgBoxStyle.RetryCancel, "用户名或密码错误")
         End If
         dsAdmin = Nothing
         adpAdmin = Nothing
