@@ -32,6 +32,7 @@ Public Class LoginForm1
                     Form1.ToolStripStatusLabel2.AutoSize = False
                     Form1.ToolStripStatusLabel2.BorderStyle = Border3DStyle.Flat
                     Form1.ShowDialog()
+                    Me.Close()
                 Else
                     Dim message As MsgBoxResult = MsgBox("用户名或密码错误，请重试？", MsgBoxStyle.RetryCancel, "用户名或密码错误")
                     If message = MsgBoxResult.Cancel Then

@@ -1,5 +1,0 @@
-Public Class Form1
-    Private Sub Form1_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
-        Application.Exit()
-    End Sub
-End Class
